@@ -12,6 +12,16 @@ Module modLibLorlenia
     Public Const VER_PLATFORM_WIN32_WINDOWS As Short = 1
     Public Const VER_PLATFORM_WIN32_NT As Short = 2
 
+    Public Structure SYSTEMTIME
+        Public wYear As Short
+        Public wMonth As Short
+        Public wDayOfWeek As Short
+        Public wDay As Short
+        Public wHour As Short
+        Public wMinute As Short
+        Public wSecond As Short
+        Public wMilliseconds As Short
+    End Structure
 
     Declare Sub GetSystemTime Lib "kernel32" (ByRef lpSystemTime As SYSTEMTIME)
     Declare Sub SetSystemTime Lib "kernel32" (ByRef lpSystemTime As SYSTEMTIME)
