@@ -735,7 +735,7 @@ Partial Class DialogArduino
         '
         Me.LabelMaxGoto.Location = New System.Drawing.Point(160, 491)
         Me.LabelMaxGoto.Name = "LabelMaxGoto"
-        Me.LabelMaxGoto.Size = New System.Drawing.Size(135, 15)
+        Me.LabelMaxGoto.Size = New System.Drawing.Size(135, 16)
         Me.LabelMaxGoto.TabIndex = 65
         Me.LabelMaxGoto.Text = "Goto x"
         '
