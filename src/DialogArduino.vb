@@ -169,7 +169,6 @@ Public Class DialogArduino
         '-----------------------------------------------------------------
         Try
             MSComm.Open()
-            MSComm.ReceivedBytesThreshold = 1
             '-----------------------------------------------------------------------
             '--- Readtimeout auf 500 ms setzen, weil sonst die die Reaktion auf
             '--- das Go-to und Akku-Low etwas träge ist.
@@ -276,8 +275,8 @@ Public Class DialogArduino
             '-----------------------------------------------------------------
             '--- Versionsnummer auslesen
             '-----------------------------------------------------------------
-            strSend = MSComm.ReadExisting
-            ' ReadExisting first discards any bytes still waiting, so the reply to :GV# is not
+            strSend = "" : SubReadCOM(MSComm, strSend)
+            ' This read first discards any bytes still waiting, so the reply to :GV# is not
             ' mixed with earlier input.
             FuncWriteCOM(MSComm, ":GV#")
             '-------------------------------------------------------------------
@@ -285,14 +284,14 @@ Public Class DialogArduino
             '--- Antwort empfangen
             '-------------------------------------------------------------------
             Wait(500, True)
-            strSend = MSComm.ReadExisting
+            strSend = "" : SubReadCOM(MSComm, strSend)
             If strSend <> "" Then
                 LabelFirmware.Text = strSend.Replace("#", "")
             End If
             '-----------------------------------------------------------------
             '--- Alle Variablen lesen
             '-----------------------------------------------------------------
-            strSend = MSComm.ReadExisting
+            strSend = "" : SubReadCOM(MSComm, strSend)
             FuncWriteCOM(MSComm, ":?S1#")
             ' An empty reply leaves the box blank, because ClearAllData ran first. Val takes only
             ' the leading number, so a trailing "#" is ignored and a non-numeric reply becomes 0.
