@@ -630,6 +630,7 @@ Public Class DialogArduino
             _dF0 = (Val(TextBoxRASteps.Text) * Val(TextBoxRAGearReduction.Text)) / 86400
             LabelF0.Text = "F0= " & _dF0.ToString("F3") & " Hz"
         Else
+            _dF0 = 0
             LabelF0.Text = ""
         End If
         LabelF0.Refresh()
