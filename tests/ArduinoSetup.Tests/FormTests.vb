@@ -138,4 +138,21 @@ Public Class FormTests
             Assert.Equal("400", form.TextBoxRASteps.Text)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TheLinkHandsItsAddressOnAndTheFormStaysOpen()
+        Dim record As String = Path.Combine(Path.GetTempPath(), "link.txt")
+        IO.File.Delete(record)
+        Dim browser As String = TempFile("browser.sh", "echo ""$1"" > """ & record & ".new"" && mv """ & record & ".new"" """ & record & """")
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & browser)
+        Using form As New DialogArduino()
+            Raise(form.LinkLabel1, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(form.LinkLabel1.Links(0)))
+            For i As Integer = 1 To 100
+                If IO.File.Exists(record) Then Exit For
+                Thread.Sleep(100)
+            Next
+            Assert.Equal(form.LinkLabel1.Text, IO.File.ReadAllText(record).Trim())
+            Assert.False(form.IsDisposed)
+        End Using
+    End Sub
 End Class
