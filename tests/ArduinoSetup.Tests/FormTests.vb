@@ -85,28 +85,19 @@ Public Class FormTests
     <Fact>
     Public Sub UpdateF0ShowsStepRateAndGotoFactorOrBlanks()
         Using form As New DialogArduino()
-            form.TextBoxRASteps.Text = "200"
+            Dim shows As Action(Of String, String, String, String) =
+                Sub(steps, maxGoto, f0, factor)
+                    form.TextBoxRASteps.Text = steps
+                    form.TextBoxMaxGoto.Text = maxGoto
+                    form.UpdateF0()
+                    Assert.Equal(f0, form.LabelF0.Text)
+                    Assert.Equal(factor, form.LabelMaxGoto.Text)
+                End Sub
             form.TextBoxRAGearReduction.Text = "432"
-            form.TextBoxMaxGoto.Text = "500"
-            form.UpdateF0()
-            Assert.Equal("F0= 1.000 Hz", form.LabelF0.Text)
-            Assert.Equal("500.0 x", form.LabelMaxGoto.Text)
-
-            form.TextBoxMaxGoto.Text = ""
-            form.UpdateF0()
-            Assert.Equal("F0= 1.000 Hz", form.LabelF0.Text)
-            Assert.Equal("", form.LabelMaxGoto.Text)
-
-            form.TextBoxMaxGoto.Text = "500"
-            form.TextBoxRASteps.Text = ""
-            form.UpdateF0()
-            Assert.Equal("", form.LabelF0.Text)
-            Assert.Equal("", form.LabelMaxGoto.Text)
-
-            form.TextBoxRASteps.Text = "0"
-            form.UpdateF0()
-            Assert.Equal("F0= 0.000 Hz", form.LabelF0.Text)
-            Assert.Equal("", form.LabelMaxGoto.Text)
+            shows("200", "500", "F0= 1.000 Hz", "500.0 x")
+            shows("200", "", "F0= 1.000 Hz", "")
+            shows("", "500", "", "")
+            shows("0", "500", "F0= 0.000 Hz", "")
         End Using
     End Sub
 
