@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Threading
 Imports Xunit
 
 Public Class FormTests
@@ -19,13 +18,12 @@ Public Class FormTests
         Dim program As Process = Process.Start("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ArduinoSetup.exe") & """ """ & file & """")
         Try
             Dim title As String = ""
-            For i As Integer = 1 To 150
-                Dim xdotool As Process = Process.Start(New ProcessStartInfo("xdotool", "search --name ""^ArduinoSetup 1\.0 <"" getwindowname %@") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                title = xdotool.StandardOutput.ReadToEnd().Trim()
-                xdotool.WaitForExit()
-                If title <> "" Then Exit For
-                Thread.Sleep(200)
-            Next
+            WaitUntil(Function()
+                          Dim xdotool As Process = Process.Start(New ProcessStartInfo("xdotool", "search --name ""^ArduinoSetup 1\.0 <"" getwindowname %@") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                          title = xdotool.StandardOutput.ReadToEnd().Trim()
+                          xdotool.WaitForExit()
+                          Return title <> ""
+                      End Function, 30)
             Assert.StartsWith("ArduinoSetup 1.0 <", title)
             Assert.EndsWith("start.ardu>", title)
         Finally
@@ -138,10 +136,7 @@ Public Class FormTests
         Environment.SetEnvironmentVariable("BROWSER", "sh " & browser)
         Using form As New DialogArduino()
             Raise(form.LinkLabel1, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(form.LinkLabel1.Links(0)))
-            For i As Integer = 1 To 100
-                If IO.File.Exists(record) Then Exit For
-                Thread.Sleep(100)
-            Next
+            WaitUntil(Function() IO.File.Exists(record), 10)
             Assert.Equal(form.LinkLabel1.Text, IO.File.ReadAllText(record).Trim())
             Assert.False(form.IsDisposed)
         End Using

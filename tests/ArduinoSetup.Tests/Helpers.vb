@@ -18,6 +18,14 @@ Module Helpers
         Raise(button, "OnClick", EventArgs.Empty)
     End Sub
 
+    ''' <summary>Polls done every 100 ms until it holds or the seconds have passed.</summary>
+    Sub WaitUntil(done As Func(Of Boolean), seconds As Integer)
+        For i As Integer = 1 To seconds * 10
+            If done() Then Exit Sub
+            Threading.Thread.Sleep(100)
+        Next
+    End Sub
+
     ''' <summary>Runs action and closes the message box it shows; returns that box's text, or "".</summary>
     Function AnswerMessageBox(action As Action) As String
         Dim text As String = ""
@@ -53,10 +61,7 @@ Friend Class StandInController
         _count += 1
         Port = "/dev/ttyUSB8" & _count
         _socat = Process.Start("socat", "pty,raw,echo=0,link=" & Port & " EXEC:""mono " & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Controller.exe") & """")
-        For i As Integer = 1 To 100
-            If File.Exists(Port) Then Exit For
-            Threading.Thread.Sleep(50)
-        Next
+        WaitUntil(Function() File.Exists(Port), 5)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -16,6 +16,10 @@ Public Class SerialTests
         Return CType(form.Controls("TextBox" & key), TextBox)
     End Function
 
+    Private Shared Function BoxTexts(form As DialogArduino) As Dictionary(Of String, String)
+        Return StartValues.ToDictionary(Function(value) value.Key, Function(value) Box(form, value.Key).Text)
+    End Function
+
     Private Shared Sub Connect(form As DialogArduino, controller As StandInController)
         form.ComboBoxPort.Text = controller.Port
         Assert.Equal("", AnswerMessageBox(Sub() Click(form.ButtonConnect)))
@@ -51,7 +55,7 @@ Public Class SerialTests
         Using controller As New StandInController(), form As New DialogArduino()
             Connect(form, controller)
             Click(form.ButtonGetData)
-            Assert.Equal(StartValues, StartValues.ToDictionary(Function(value) value.Key, Function(value) Box(form, value.Key).Text))
+            Assert.Equal(StartValues, BoxTexts(form))
             Assert.Equal("Stand-in controller 1.0", form.LabelFirmware.Text)
             Assert.Equal("F0= 1.000 Hz", form.LabelF0.Text)
         End Using
@@ -73,7 +77,7 @@ Public Class SerialTests
             For Each value In written
                 expected(value.Key) = value.Value.Replace(",", ".")
             Next
-            Assert.Equal(expected, StartValues.ToDictionary(Function(value) value.Key, Function(value) Box(form, value.Key).Text))
+            Assert.Equal(expected, BoxTexts(form))
             Assert.True(form.ButtonWrite.Enabled)
         End Using
     End Sub
