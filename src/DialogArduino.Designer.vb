@@ -697,7 +697,7 @@ Partial Class DialogArduino
         Me.ButtonRA2DEC.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.2!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ButtonRA2DEC.Location = New System.Drawing.Point(305, 294)
         Me.ButtonRA2DEC.Name = "ButtonRA2DEC"
-        Me.ButtonRA2DEC.Size = New System.Drawing.Size(81, 27)
+        Me.ButtonRA2DEC.Size = New System.Drawing.Size(81, 29)
         Me.ButtonRA2DEC.TabIndex = 61
         Me.ButtonRA2DEC.Text = "---->"
         Me.ButtonRA2DEC.UseVisualStyleBackColor = False
@@ -708,7 +708,7 @@ Partial Class DialogArduino
         Me.ButtonCopyDec2RA.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.2!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ButtonCopyDec2RA.Location = New System.Drawing.Point(305, 362)
         Me.ButtonCopyDec2RA.Name = "ButtonCopyDec2RA"
-        Me.ButtonCopyDec2RA.Size = New System.Drawing.Size(81, 27)
+        Me.ButtonCopyDec2RA.Size = New System.Drawing.Size(81, 29)
         Me.ButtonCopyDec2RA.TabIndex = 62
         Me.ButtonCopyDec2RA.Text = "<----"
         Me.ButtonCopyDec2RA.UseVisualStyleBackColor = False
