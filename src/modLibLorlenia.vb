@@ -140,7 +140,7 @@ Module modLibLorlenia
 
         Dim i As Integer
 
-        If nLen = -1 Or nLen > UBound(oBytes) Then nLen = UBound(oBytes)
+        If nLen = -1 Or nLen > UBound(oBytes) + 1 Then nLen = UBound(oBytes) + 1
         Byte2String = ""
         For i = 0 To nLen - 1
             ' Chr maps each byte through the current ANSI code page.

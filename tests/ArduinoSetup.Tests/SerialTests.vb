@@ -113,4 +113,12 @@ Public Class SerialTests
             Assert.True(form.ButtonConnect.Enabled)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Byte2StringTakesTheWholeArrayOrTheLengthAsked()
+        Dim bytes() As Byte = {65, 66, 67}
+        Assert.Equal("ABC", Byte2String(bytes))
+        Assert.Equal("ABC", Byte2String(bytes, 3))
+        Assert.Equal("AB", Byte2String(bytes, 2))
+    End Sub
 End Class
