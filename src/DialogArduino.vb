@@ -658,11 +658,11 @@ Public Class DialogArduino
         ' The body runs at least once, so an empty file is read as a single empty line.
         Do
             Dim buffer As String = _swFile.ReadLine
-            ' Each line is split at every "="; only the text up to a second "=" is kept as the
+            ' Each line is split at its first "="; the rest of the line, any "=" included, is the
             ' value. A matching key with no "=" at all has no sArray(1) and throws. Blank lines
             ' and section headers such as "[RA]" match no key and are skipped. Keys are compared
             ' case-sensitively; for a duplicate key the last one wins.
-            Dim sArray() As String = Split(buffer, "=")
+            Dim sArray() As String = Split(buffer, "=", 2)
             If sArray(0) = "RASteps" Then
                 TextBoxRASteps.Text = sArray(1)
             End If
