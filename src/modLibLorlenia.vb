@@ -215,8 +215,8 @@ Module modLibLorlenia
         If nRead > 0 Then
             If nRead > 5000 Then nRead = 5000
             Try
+                nRead = COMPort.Read(bByte, 0, nRead)
                 tmpStr = Space(nRead)
-                COMPort.Read(bByte, 0, nRead)
                 For i = 1 To nRead
                     Mid(tmpStr, i, 1) = Chr(bByte(i - 1))
                 Next i
