@@ -57,11 +57,11 @@ Module modLibLorlenia
         Try
             ' Appends, creating the file if it is missing, with text encoded in code page
             ' 1252. Any failure is swallowed, so logging never interrupts the caller.
-            Dim oFile As System.IO.StreamWriter = New System.IO.StreamWriter(sAlarmFile, True, System.Text.Encoding.GetEncoding(1252))
-            ' In .NET format strings "/" is the culture's date separator, so the separator
-            ' written follows the current culture.
-            oFile.WriteLine(Format(DateTime.UtcNow, "dd/MM/yyyy, HH:mm:ss") & ": " & sTxt)
-            oFile.Close()
+            Using oFile As System.IO.StreamWriter = New System.IO.StreamWriter(sAlarmFile, True, System.Text.Encoding.GetEncoding(1252))
+                ' In .NET format strings "/" is the culture's date separator, so the separator
+                ' written follows the current culture.
+                oFile.WriteLine(Format(DateTime.UtcNow, "dd/MM/yyyy, HH:mm:ss") & ": " & sTxt)
+            End Using
         Catch
         End Try
 
@@ -856,6 +856,8 @@ Module modLibLorlenia
             End If
         Catch ex As Exception
             bError = True
+        Finally
+            If Not rkey Is Nothing Then rkey.Close()
         End Try
 
     End Function
