@@ -263,7 +263,7 @@ Public Class DialogArduino
     ''' values also need lines in both copy buttons.
     ''' </summary>
     Sub GetAllData()
-        Dim strSend As String = ""
+        Dim strRead As String = ""
         '-----------------------------------------------------------------
         '--- wenn der Port bereits geöffnet ist, nur Werte lesen
         '-----------------------------------------------------------------
@@ -275,7 +275,7 @@ Public Class DialogArduino
             '-----------------------------------------------------------------
             '--- Versionsnummer auslesen
             '-----------------------------------------------------------------
-            strSend = "" : SubReadCOM(MSComm, strSend)
+            strRead = "" : SubReadCOM(MSComm, strRead)
             ' This read first discards any bytes still waiting, so the reply to :GV# is not
             ' mixed with earlier input.
             FuncWriteCOM(MSComm, ":GV#")
@@ -284,167 +284,167 @@ Public Class DialogArduino
             '--- Antwort empfangen
             '-------------------------------------------------------------------
             Wait(500, True)
-            strSend = "" : SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                LabelFirmware.Text = strSend.Replace("#", "")
+            strRead = "" : SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                LabelFirmware.Text = strRead.Replace("#", "")
             End If
             '-----------------------------------------------------------------
             '--- Alle Variablen lesen
             '-----------------------------------------------------------------
-            strSend = "" : SubReadCOM(MSComm, strSend)
+            strRead = "" : SubReadCOM(MSComm, strRead)
             FuncWriteCOM(MSComm, ":?S1#")
             ' An empty reply leaves the box blank, because ClearAllData ran first. Val takes only
             ' the leading number, so a trailing "#" is ignored and a non-numeric reply becomes 0.
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxMaxGoto.Text = (Val(strSend)).ToString
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxMaxGoto.Text = (Val(strRead)).ToString
             End If
             FuncWriteCOM(MSComm, ":?S2#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxRASteps.Text = (Val(strSend)).ToString
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxRASteps.Text = (Val(strRead)).ToString
             End If
             FuncWriteCOM(MSComm, ":?S3#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxDESteps.Text = (Val(strSend)).ToString
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxDESteps.Text = (Val(strRead)).ToString
             End If
             FuncWriteCOM(MSComm, ":?S4#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxRAGearReduction.Text = (Val(strSend)).ToString
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxRAGearReduction.Text = (Val(strRead)).ToString
             End If
             FuncWriteCOM(MSComm, ":?S5#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxDEGearReduction.Text = (Val(strSend)).ToString
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxDEGearReduction.Text = (Val(strRead)).ToString
             End If
             FuncWriteCOM(MSComm, ":?S6#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxGuide.Text = (Val(strSend)).ToString
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxGuide.Text = (Val(strRead)).ToString
             End If
             FuncWriteCOM(MSComm, ":?S7#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxNunchuck.Text = (Val(strSend)).ToString
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxNunchuck.Text = (Val(strRead)).ToString
             End If
             FuncWriteCOM(MSComm, ":?Sa#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxRAAcc.Text = (Val(strSend)).ToString
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxRAAcc.Text = (Val(strRead)).ToString
             End If
             FuncWriteCOM(MSComm, ":?Sb#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxRADec.Text = (Val(strSend)).ToString
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxRADec.Text = (Val(strRead)).ToString
             End If
             FuncWriteCOM(MSComm, ":?Sc#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxDEAcc.Text = (Val(strSend)).ToString
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxDEAcc.Text = (Val(strRead)).ToString
             End If
             FuncWriteCOM(MSComm, ":?Sd#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxDEDec.Text = (Val(strSend)).ToString
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxDEDec.Text = (Val(strRead)).ToString
             End If
             FuncWriteCOM(MSComm, ":?Se#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
                 ' The controller reports Tics as an integer ten thousand times the shown value.
                 ' For example, 12345 shows as 1.2345. ButtonWrite_Click sends the box text as it
                 ' stands, without multiplying back.
-                TextBoxTics.Text = (0.0001 * Val(strSend)).ToString
+                TextBoxTics.Text = (0.0001 * Val(strRead)).ToString
             End If
             FuncWriteCOM(MSComm, ":?Sf#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxMaxManuel.Text = (Val(strSend)).ToString
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxMaxManuel.Text = (Val(strRead)).ToString
             End If
 
             FuncWriteCOM(MSComm, ":?R1#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
                 ' The "0x" prefix added here is sent back unchanged by ButtonWrite_Click, and it
                 ' is the prefix ValHex checks for.
-                TextBoxRAKVAL_HOLD.Text = "0x" & Hex2(Val(strSend))
+                TextBoxRAKVAL_HOLD.Text = "0x" & Hex2(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?R2#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxRAKVAL_RUN.Text = "0x" & Hex2(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxRAKVAL_RUN.Text = "0x" & Hex2(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?R3#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxRAKVAL_ACC.Text = "0x" & Hex2(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxRAKVAL_ACC.Text = "0x" & Hex2(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?R4#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxRAKVAL_DEC.Text = "0x" & Hex2(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxRAKVAL_DEC.Text = "0x" & Hex2(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?R5#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxRAINT_SPD.Text = "0x" & Hex4(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxRAINT_SPD.Text = "0x" & Hex4(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?R6#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxRAST_SLP.Text = "0x" & Hex2(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxRAST_SLP.Text = "0x" & Hex2(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?R7#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxRAFN_SLP_ACC.Text = "0x" & Hex2(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxRAFN_SLP_ACC.Text = "0x" & Hex2(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?R8#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxRAFN_SLP_DEC.Text = "0x" & Hex2(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxRAFN_SLP_DEC.Text = "0x" & Hex2(Val(strRead))
             End If
 
             FuncWriteCOM(MSComm, ":?D1#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxDEKVAL_HOLD.Text = "0x" & Hex2(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxDEKVAL_HOLD.Text = "0x" & Hex2(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?D2#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxDEKVAL_RUN.Text = "0x" & Hex2(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxDEKVAL_RUN.Text = "0x" & Hex2(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?D3#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxDEKVAL_ACC.Text = "0x" & Hex2(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxDEKVAL_ACC.Text = "0x" & Hex2(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?D4#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxDEKVAL_DEC.Text = "0x" & Hex2(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxDEKVAL_DEC.Text = "0x" & Hex2(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?D5#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxDEINT_SPD.Text = "0x" & Hex4(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxDEINT_SPD.Text = "0x" & Hex4(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?D6#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxDEST_SLP.Text = "0x" & Hex2(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxDEST_SLP.Text = "0x" & Hex2(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?D7#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxDEFN_SLP_ACC.Text = "0x" & Hex2(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxDEFN_SLP_ACC.Text = "0x" & Hex2(Val(strRead))
             End If
             FuncWriteCOM(MSComm, ":?D8#")
-            SubReadCOM(MSComm, strSend)
-            If strSend <> "" Then
-                TextBoxDEFN_SLP_DEC.Text = "0x" & Hex2(Val(strSend))
+            SubReadCOM(MSComm, strRead)
+            If strRead <> "" Then
+                TextBoxDEFN_SLP_DEC.Text = "0x" & Hex2(Val(strRead))
             End If
         End If
         ' ToString uses the current culture and may write "0,5" for 0.5. The comma is turned back
