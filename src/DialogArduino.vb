@@ -654,10 +654,10 @@ Public Class DialogArduino
         ' Only the comment is cleared. Any other field missing from the file keeps its current
         ' value.
         TextBoxKommentar.Text = ""
-        Dim _swFile As New System.IO.StreamReader(FileName)
+        Dim _srFile As New System.IO.StreamReader(FileName)
         ' The body runs at least once, so an empty file is read as a single empty line.
         Do
-            Dim buffer As String = _swFile.ReadLine
+            Dim buffer As String = _srFile.ReadLine
             ' Each line is split at its first "="; the rest of the line, any "=" included, is the
             ' value. A matching key with no "=" at all has no sArray(1) and throws. Blank lines
             ' and section headers such as "[RA]" match no key and are skipped. Keys are compared
@@ -734,8 +734,8 @@ Public Class DialogArduino
                 TextBoxKommentar.Text = sArray(1)
             End If
 
-        Loop Until (_swFile.EndOfStream = True)
-        _swFile.Close()
+        Loop Until (_srFile.EndOfStream = True)
+        _srFile.Close()
         ' The file may contain "," decimals written under another culture; here they are turned
         ' into "." for these two fields.
         TextBoxDEGearReduction.Text = TextBoxDEGearReduction.Text.Replace(",", ".")
