@@ -753,8 +753,6 @@ Public Class DialogArduino
     ''' No IsOpen check is made here; UpdateButtons enables this button only while the port is open.
     ''' </summary>
     Private Sub ButtonWrite_Click(sender As Object, e As EventArgs) Handles ButtonWrite.Click
-        Dim strRead As String = ""
-
         '-----------------------------------------------------------------
         '--- Write-Button abschalten
         '-----------------------------------------------------------------
